@@ -1,0 +1,38 @@
+Imports LibIvana
+Module ModuloBase
+    ''' <summary>
+    ''' Shared so that Random objects created close together don't get the same time-based seed and
+    ''' repeat values.
+    ''' </summary>
+    Public MioRandom As New Random
+    Public Sub ImpostaForm(ByRef QualeForm As Form)
+        Try
+            ' This relative path resolves against the current directory, not the application
+            ' folder the sounds use.
+            QualeForm.Cursor = New System.Windows.Forms.Cursor("Bigmaus.cur")
+            Dim Ctrl As Control
+            For Each Ctrl In QualeForm.Controls
+                Ctrl.Cursor = New System.Windows.Forms.Cursor("Bigmaus.cur")
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Public Sub SuonoSi()
+        Dim S As New clsSuoni
+        S.Stoppa()
+        S.FileName = My.Application.Info.DirectoryPath & "\suoni\si.wav"
+        S.Play()
+    End Sub
+    Public Sub SuonoNo()
+        Dim S As New clsSuoni
+        S.Stoppa()
+        S.FileName = My.Application.Info.DirectoryPath & "\suoni\no.wav"
+        S.Play()
+    End Sub
+    Public Sub SuonoBlip()
+        Dim S As New clsSuoni
+        S.FileName = My.Application.Info.DirectoryPath & "\suoni\blip.wav"
+        S.Play()
+    End Sub
+End Module
