@@ -206,10 +206,12 @@ Public Class Form1
                             dFirst *= dSecond
                         Case "/"
                             ' This leaves before LastInput becomes Operator. Cancel makes the next
-                            ' digit start a new entry instead of appending to the error text.
+                            ' digit start a new entry instead of appending to the error text, and
+                            ' iNumOps = 0 makes that entry the first number of a new calculation.
                             If dSecond = 0 Then
                                 Me.lblDisplay.Text = "Errore"
                                 LastInput = Operation.Cancel
+                                iNumOps = 0
                                 Exit Sub
                             End If
                             dFirst /= dSecond
