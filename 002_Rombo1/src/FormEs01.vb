@@ -154,6 +154,27 @@ Public Class FormEs01
         PictureBox1.Refresh()
     End Sub
 
+    ''' <summary>
+    ''' Picks the diagonals at random, 2 to 10 cm, computes side, perimeter and area, and the points
+    ''' that Paint draws: AC vertical, BD horizontal, O at the centre of PictureBox1, 1 cm = 10 *
+    ''' LatoMinimo pixels as on the scale bar.
+    ''' </summary>
+    Private Sub CalcolaRombo()
+        Dim Centimetro As Integer = LatoMinimo * 10
+
+        AC = MioRandom.Next(2, 11)
+        BD = MioRandom.Next(2, 11)
+        Lato = CDec(System.Math.Sqrt((AC / 2) ^ 2 + (BD / 2) ^ 2))
+        Perimetro = Lato * 4
+        Area = AC * BD / 2
+
+        PuntoO = New Point(PictureBox1.Width \ 2, PictureBox1.Height \ 2)
+        PuntoA = New Point(PuntoO.X, PuntoO.Y - CInt(AC * Centimetro / 2))
+        PuntoB = New Point(PuntoO.X + CInt(BD * Centimetro / 2), PuntoO.Y)
+        PuntoC = New Point(PuntoO.X, PuntoO.Y + CInt(AC * Centimetro / 2))
+        PuntoD = New Point(PuntoO.X - CInt(BD * Centimetro / 2), PuntoO.Y)
+    End Sub
+
     Private Sub Es1()
 
         Dim MiaStringa As String
@@ -570,7 +591,7 @@ Public Class FormEs01
 
     Private Sub ButtonCalc_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonCalc.Click
         ' calcolatrice.exe is expected in the program folder.
-        System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath & "\calcolatrice.exe")
+        System.Diagnostics.Process.Start(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "calcolatrice.exe"))
     End Sub
 
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles AboutToolStripMenuItem.Click
