@@ -160,4 +160,87 @@ Public Class Rombo1Tests
         Assert.False(Calcolatrice.WaitForExit(2000))
         Process.GetProcessById(Calcolatrice.Id).Kill()
     End Sub
+
+    ' The archive folder of the exports, pointed at a new temporary folder.
+    Private Function CartellaArchivio() As String
+        Dim Cartella = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        LibIvana.clsGestioneCartelle.NomeArea = Cartella & "\"
+        Return IO.Path.Combine(Cartella, "Rombo")
+    End Function
+
+    <Fact>
+    Public Sub SalvaPDFDegliEserciziCompletati()
+        Dim Archivio = CartellaArchivio()
+        Dim Errata = (Soluzione() + 5).ToString("0.##"), Esatta = Soluzione().ToString("0.##")
+        Rispondi(Errata)
+        Rispondi(Esatta)
+        Menu("SalvaPDFToolStripMenuItem")
+        Dim Lettore = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & IO.Directory.GetFiles(Archivio, "Rombo *.pdf").Single() & """ -") With {
+                                    .UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim Testo = Lettore.StandardOutput.ReadToEnd()
+        Lettore.WaitForExit()
+        For Each Atteso In {Date.Today.ToShortDateString(), "Rombo", "Trova il perimetro", "2p = cm " & Errata & " ", "Errato", "2p = cm " & Esatta}
+            Assert.Contains(Atteso, Testo)
+        Next
+        Assert.Empty(IO.Directory.GetFiles(Archivio, "*.fodt"))
+    End Sub
+
+    <Fact>
+    Public Sub ApriFoglioOpenOfficeConLaTabella()
+        Dim Archivio = CartellaArchivio()
+        Dim Esatta = Soluzione().ToString("0.##")
+        Rispondi(Esatta)
+        Menu("ApriFoglioOpenOfficeToolStripMenuItem")
+        Dim Documento = IO.Directory.GetFiles(Archivio, "Rombo *.fodt").Single()
+        Dim Tabella As XNamespace = "urn:oasis:names:tc:opendocument:xmlns:table:1.0"
+        Dim Celle = XDocument.Load(Documento).Descendants(Tabella + "table-row").First().Elements(Tabella + "table-cell").Select(Function(C) C.Value).ToList()
+        Assert.EndsWith("Trova il perimetro", Celle(0))
+        Assert.Equal({"2p = cm " & Esatta, ""}, Celle.Skip(1))
+        ' OpenOffice, started on the document, ended by its ids
+        Dim OpenOffice As New List(Of Process)
+        For Tentativo = 1 To 100
+            OpenOffice = Process.GetProcesses().Where(Function(P) IO.File.Exists("/proc/" & P.Id & "/cmdline") AndAlso
+                IO.File.ReadAllText("/proc/" & P.Id & "/cmdline").Contains(Documento)).ToList()
+            If OpenOffice.Any(Function(P) IO.File.ReadAllText("/proc/" & P.Id & "/cmdline").Contains("soffice.bin")) Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.NotEmpty(OpenOffice)
+        OpenOffice.ForEach(Sub(P) P.Kill())
+    End Sub
+
+    <Fact>
+    Public Sub SenzaOpenOfficeSoloIlMessaggio()
+        Dim Archivio = CartellaArchivio()
+        Dim Percorsi = Environment.GetEnvironmentVariable("PATH")
+        Dim Messaggio As String = Nothing
+        Dim Orologio As New Timer With {.Interval = 200}
+        AddHandler Orologio.Tick, Sub()
+                                      Dim Finestra = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(F) F.Text = "Azione annullata")
+                                      If Finestra IsNot Nothing Then Messaggio = Finestra.Text : Finestra.Close()
+                                  End Sub
+        Environment.SetEnvironmentVariable("PATH", Archivio)
+        Orologio.Start()
+        Try
+            Menu("SalvaPDFToolStripMenuItem")
+        Finally
+            Orologio.Stop()
+            Environment.SetEnvironmentVariable("PATH", Percorsi)
+        End Try
+        Assert.Equal("Azione annullata", Messaggio)
+        Assert.False(IO.Directory.Exists(Archivio) AndAlso IO.Directory.EnumerateFileSystemEntries(Archivio).Any())
+    End Sub
+
+    <Fact>
+    Public Sub BlocklySoloDopoLInizioDellEsercizio()
+        Dim Clic = GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Using NonMostrato As New Rombo1.FormEs01
+            Clic.Invoke(NonMostrato.ButtonBlockly, {EventArgs.Empty})
+        End Using
+        Assert.Empty(Application.OpenForms.OfType(Of Rombo1.FormBrowser))
+        Esercizio.ButtonBlockly.PerformClick()
+        Assert.Single(Application.OpenForms.OfType(Of Rombo1.FormBrowser))
+        For Each Pagina In {"index.html", "blockly.min.js", "it.js", "media/sprites.svg"}
+            Assert.True(IO.File.Exists(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "blockly", Pagina)), Pagina)
+        Next
+    End Sub
 End Class
