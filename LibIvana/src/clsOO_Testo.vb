@@ -147,7 +147,6 @@ Public Class clsOO_Testo
         For C = 0 To Colonne.Count - 1
             Dim NomeStile = "Colonna" & (C + 1)
             Dim Larghezza = (17 * Math.Max(1, Lunghezze(C)) / Totale).ToString("0.00", Globalization.CultureInfo.InvariantCulture)
-            Stili.Elements().Where(Function(S) S.Attribute(Stile + "name").Value = NomeStile).Remove()
             Stili.Add(New XElement(Stile + "style", New XAttribute(Stile + "name", NomeStile), New XAttribute(Stile + "family", "table-column"),
                                    New XElement(Stile + "table-column-properties", New XAttribute(Stile + "column-width", Larghezza & "cm"))))
             Colonne(C).SetAttributeValue(Tabella + "style-name", NomeStile)
