@@ -10,6 +10,8 @@ Public Class ctrlEsattiErratiVerticale
     Private QuantiEsatti, QuantiErrati As Integer
     Private MiaStringaEsatti As String = "Esatti"
     Private MiaStringaErrati As String = "Errati"
+    'le facce, lette una volta per tutti i contatori
+    Private Shared ReadOnly Risorse As New System.ComponentModel.ComponentResourceManager(GetType(ctrlEsattiErratiVerticale))
 
     ''' <summary>
     ''' La coppia di facce: le risorse "Esatto" e "Errato" seguite da questo numero.
@@ -86,7 +88,6 @@ Public Class ctrlEsattiErratiVerticale
     End Sub
 
     Private Sub MostraFaccia(ByVal Quale As String)
-        Dim Risorse As New System.ComponentModel.ComponentResourceManager(GetType(ctrlEsattiErratiVerticale))
         PictureFaccia.Image = CType(Risorse.GetObject(Quale & TipoImmagini), Image)
     End Sub
 End Class
