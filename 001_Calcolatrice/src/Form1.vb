@@ -107,10 +107,10 @@ Public Class Form1
 
     Private Sub FormatField(ByRef newChar As Char)
         Select Case LastInput
-            ' When no number is being typed, a new entry starts. A "." becomes "0." and a first
+            ' When no number is being typed, a new entry starts. A "," becomes "0," and a first
             ' "0" does not pile up leading zeros.
             Case Operation.CE, Operation.Cancel, Operation.[Operator], Operation.None
-                If newChar = "." Then
+                If newChar = "," Then
                     Me.lblDisplay.Text = "0" + newChar.ToString
                     LastInput = Operation.Operand
                 ElseIf newChar = "0" Then
@@ -125,8 +125,8 @@ Public Class Form1
 
             Case Operation.Operand
                 Dim sFld As String = Me.lblDisplay.Text
-                ' A second decimal point in the same entry is ignored.
-                If (newChar = ".") AndAlso (sFld.IndexOf(newChar) > 0) Then Exit Sub
+                ' A second decimal comma in the same entry is ignored.
+                If (newChar = ",") AndAlso (sFld.IndexOf(newChar) > 0) Then Exit Sub
                 sFld += newChar.ToString
                 Me.lblDisplay.Text = sFld
             Case Else
@@ -235,14 +235,12 @@ Public Class Form1
 
     Private Sub SquareRoot(ByVal sRoot As String)
         If (LastInput = Operation.Operand) OrElse (LastInput = Operation.None) Then
-            ' Val reads only "." as a decimal point and stops at the first character it can't use.
-            ' Example: Val("2,5") is 2.
-            If Val(sRoot) < 0 Then
+            ' CDbl reads the decimal comma of the display. Example: CDbl("2,25") is 2.25.
+            If CDbl(sRoot) < 0 Then
                 Me.lblDisplay.Text = "MA Error"
                 ' CE makes the next digit replace "MA Error" rather than append to it.
                 LastInput = Operation.CE
             Else
-                sRoot = Val(sRoot)
                 Me.lblDisplay.Text = System.Math.Sqrt(CDbl(sRoot)).ToString()
                 ' None lets the root count as an entered number in DisplayResult. Example: 9 gives
                 ' 3.
@@ -278,15 +276,15 @@ Public Class Form1
 
     Private Sub Form1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Select Case e.KeyChar
-            ' Keys 0-9, backspace, + - * /, "." and Enter are handled. Enter acts like the "="
-            ' button but adds nothing to the tape.
+            ' Keys 0-9, backspace, + - * /, "." and Enter are handled. "." enters the decimal comma.
+            ' Enter acts like the "=" button but adds nothing to the tape.
             Case Convert.ToChar(48) To Convert.ToChar(57) : FormatField(e.KeyChar) : LastInput = Operation.Operand
             Case Convert.ToChar(8) : Backspace()
             Case Convert.ToChar(43) : Addition()
             Case Convert.ToChar(45) : Subtraction()
             Case Convert.ToChar(42) : Multiplication()
             Case Convert.ToChar(47) : Division()
-            Case Convert.ToChar(46) : FormatField(e.KeyChar)
+            Case Convert.ToChar(46) : FormatField(",")
             Case ControlChars.Cr : DisplayResult() : cOperator = "="
         End Select
     End Sub

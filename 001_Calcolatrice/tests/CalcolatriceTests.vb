@@ -53,6 +53,10 @@ Public Class CalcolatriceTests
     Public Sub VirgolaDecimale()
         Premi("btn1", "btn2", "btnPoint", "btn5", "btnAdd", "btn7", "btnEqual")
         Assert.Equal("19,5", Display)
+        Premi("btnPoint", "btn2", "btnPoint", "btn5")
+        Assert.Equal("0,25", Display)
+        Premi("btnAdd", "btn1", "btnEqual")
+        Assert.Equal("1,25", Display)
     End Sub
 
     <Fact>
@@ -67,8 +71,8 @@ Public Class CalcolatriceTests
 
     <Fact>
     Public Sub RadiceQuadrata()
-        Premi("btn9", "btnSqrt")
-        Assert.Equal("3", Display)
+        Premi("btn2", "btnPoint", "btn2", "btn5", "btnSqrt")
+        Assert.Equal("1,5", Display)
     End Sub
 
     <Fact>
@@ -86,8 +90,8 @@ Public Class CalcolatriceTests
     Public Sub Tastiera()
         Digita("6*7-")
         Assert.Equal("42", Display)
-        Digita("2/4+1" & vbCr)
-        Assert.Equal("11", Display)
+        Digita("2/4+1.5" & vbCr)
+        Assert.Equal("11,5", Display)
     End Sub
 
     <Fact>
