@@ -145,14 +145,22 @@ Public Class Rombo1Tests
         Assert.Equal("Rombo - 1" & vbCrLf & "ver. 1.0", Finestra.Controls.Find("LabelInformazioni", True)(0).Text)
     End Sub
 
+    ' The command line of a process, empty once the process has ended.
+    Private Shared Function RigaDiComando(P As Process) As String
+        Try
+            Return IO.File.ReadAllText("/proc/" & P.Id & "/cmdline")
+        Catch ex As IO.IOException
+            Return ""
+        End Try
+    End Function
+
     <Fact>
     Public Sub CalcolatriceAvviata()
         Dim Prima = Process.GetProcesses().Select(Function(P) P.Id).ToList()
         Esercizio.ButtonCalc.PerformClick()
         Dim Calcolatrice As Process = Nothing
         For Tentativo = 1 To 50
-            Calcolatrice = Process.GetProcesses().FirstOrDefault(Function(P) Not Prima.Contains(P.Id) AndAlso
-                IO.File.Exists("/proc/" & P.Id & "/cmdline") AndAlso IO.File.ReadAllText("/proc/" & P.Id & "/cmdline").Contains("calcolatrice.exe"))
+            Calcolatrice = Process.GetProcesses().FirstOrDefault(Function(P) Not Prima.Contains(P.Id) AndAlso RigaDiComando(P).Contains("calcolatrice.exe"))
             If Calcolatrice IsNot Nothing Then Exit For
             Threading.Thread.Sleep(100)
         Next
@@ -199,13 +207,13 @@ Public Class Rombo1Tests
         ' OpenOffice, started on the document, ended by its ids
         Dim OpenOffice As New List(Of Process)
         For Tentativo = 1 To 100
-            OpenOffice = Process.GetProcesses().Where(Function(P) IO.File.Exists("/proc/" & P.Id & "/cmdline") AndAlso
-                IO.File.ReadAllText("/proc/" & P.Id & "/cmdline").Contains(Documento)).ToList()
-            If OpenOffice.Any(Function(P) IO.File.ReadAllText("/proc/" & P.Id & "/cmdline").Contains("soffice.bin")) Then Exit For
+            Dim Righe = Process.GetProcesses().ToDictionary(Function(P) P, AddressOf RigaDiComando)
+            OpenOffice = Righe.Keys.Where(Function(P) Righe(P).Contains(Documento)).ToList()
+            If OpenOffice.Any(Function(P) Righe(P).Contains("soffice.bin")) Then Exit For
             Threading.Thread.Sleep(100)
         Next
         Assert.NotEmpty(OpenOffice)
-        OpenOffice.ForEach(Sub(P) P.Kill())
+        OpenOffice.Where(Function(P) Not P.HasExited).ToList().ForEach(Sub(P) P.Kill())
     End Sub
 
     <Fact>
