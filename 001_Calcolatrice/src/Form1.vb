@@ -183,7 +183,10 @@ Public Class Form1
                         ' counts as the decimal separator depends on regional settings.
                         dFirst = CDbl(Me.lblDisplay.Text())
                     Catch ex As Exception
+                        ' As after a division by zero, the next entry starts a new calculation.
                         Me.lblDisplay.Text = "Errore"
+                        LastInput = Operation.Cancel
+                        iNumOps = 0
                         Exit Sub
                     End Try
 
@@ -192,6 +195,8 @@ Public Class Form1
                         dSecond = CDbl(Me.lblDisplay.Text())
                     Catch ex As Exception
                         Me.lblDisplay.Text = "Errore"
+                        LastInput = Operation.Cancel
+                        iNumOps = 0
                         Exit Sub
                     End Try
 

@@ -59,13 +59,19 @@ Public Class CalcolatriceTests
         Assert.Equal("1,25", Display)
     End Sub
 
+    ' A division by zero, or a number too long for a Double, shows "Errore"; the next entry
+    ' starts a new calculation.
     <Fact>
-    Public Sub DivisionePerZeroPoiNuovoCalcolo()
+    Public Sub ErrorePoiNuovoCalcolo()
         Premi("btn2", "btnDivide", "btn0", "btnEqual")
         Assert.Equal("Errore", Display)
         Premi("btn5")
         Assert.Equal("5", Display)
         Premi("btnAdd", "btn3", "btnEqual")
+        Assert.Equal("8", Display)
+        Digita(New String("9"c, 400) & vbCr)
+        Assert.Equal("Errore", Display)
+        Premi("btn5", "btnAdd", "btn3", "btnEqual")
         Assert.Equal("8", Display)
     End Sub
 
