@@ -12,7 +12,8 @@ Public Class FormEs01
 
 
     ''' <summary>
-    ''' Rows are indexed by QuantiEserciziCompletati (0 to 100). Column 0 holds the question text,
+    ''' Rows are indexed by QuantiEserciziCompletati (0 to 100 at first; ControllaNumero adds rows as
+    ''' they are needed). Column 0 holds the question text,
     ''' column 1 the report label with the typed answer, column 2 "Errato" or nothing.
     ''' </summary>
     Private ArchivioPerStampa(100, 2) As String
@@ -272,10 +273,10 @@ Public Class FormEs01
         Label1.Text = MiaStringa + vbCr
 
         MiaStringa = StrArea & " "
-        If Area = CInt(AC) Then
+        If Area = CInt(Area) Then
             MiaStringa = MiaStringa & Area.ToString.Trim
         Else
-            ' Area always keeps two decimals here, e.g. 12.5 shows as 12.50.
+            ' A fractional area keeps two decimals here, e.g. 12.5 shows as 12.50.
             MiaStringa = MiaStringa & Format(Area, StringaformattazioneArea)
         End If
         Label1.Text &= MiaStringa + vbCr
@@ -318,7 +319,7 @@ Public Class FormEs01
         Label1.Text = MiaStringa + vbCr
 
         MiaStringa = StrArea & " "
-        If Area = CInt(AC) Then
+        If Area = CInt(Area) Then
             MiaStringa = MiaStringa & Area.ToString.Trim
         Else
             MiaStringa = MiaStringa & Format(Area, StringaformattazioneArea)
@@ -396,6 +397,8 @@ Public Class FormEs01
                 Next j
             Next I
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Azione annullata")
+            Exit Sub
         End Try
 
         clsOO_Testo.DimensionaAutomaticamenteColonne()
@@ -439,8 +442,9 @@ Public Class FormEs01
             Exit Sub
         End If
 
-        ' An empty answer is neither checked nor counted.
-        If TextBoxNumero.Text = "" Then         'sicurezza
+        ' An empty answer, or one that is no number such as a lone comma, is neither checked nor
+        ' counted.
+        If Not IsNumeric(TextBoxNumero.Text.Replace(".", ",")) Then         'sicurezza
             TextBoxNumero.Focus()
             Exit Sub
         End If
@@ -465,6 +469,12 @@ Public Class FormEs01
         End If
         'incrementa variabile per esercizi completati
         QuantiEserciziCompletati += 1
+        ' The archive gets 100 more rows when the next answer would pass its last row.
+        If QuantiEserciziCompletati > ArchivioPerStampa.GetUpperBound(0) Then
+            Dim Archivio(QuantiEserciziCompletati + 100, 2) As String
+            Array.Copy(ArchivioPerStampa, Archivio, ArchivioPerStampa.Length)
+            ArchivioPerStampa = Archivio
+        End If
     End Sub
 
     Private Sub TextBox_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBoxNumero.KeyUp
@@ -527,19 +537,23 @@ Public Class FormEs01
             M2 = -2
             For I = 0 To PictureBox1.Width Step LatoMinimo      'CENTIMETRI
                 If M2 Mod 10 = 0 Then
-                    gr.DrawLine(Pen1, I, 0, I, PictureBox1.Width)
+                    gr.DrawLine(Pen1, I, 0, I, PictureBox1.Height)
                 Else
                     If M2 Mod 5 = 0 Then
-                        gr.DrawLine(Pen2, I, 0, I, PictureBox1.Width)
+                        gr.DrawLine(Pen2, I, 0, I, PictureBox1.Height)
                     Else    'millimetri
-                        gr.DrawLine(Pen3, I, 0, I, PictureBox1.Width)
+                        gr.DrawLine(Pen3, I, 0, I, PictureBox1.Height)
                     End If
                 End If
                 M2 += 1
             Next I
+            Pen1.Dispose() : Pen2.Dispose() : Pen3.Dispose()
         End If
-        'inserisce Bitmap in Picturebox
+        gr.Dispose()
+        'inserisce Bitmap in Picturebox, e libera quella di prima
+        Dim Vecchia As Image = PictureBox1.Image
         PictureBox1.Image = bm
+        If Vecchia IsNot Nothing Then Vecchia.Dispose()
     End Sub
 
     Private Sub PictureBox1_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles PictureBox1.Paint
@@ -581,6 +595,7 @@ Public Class FormEs01
         g.DrawLine(MiaPen, LatoMinimo * 12, LatoMinimo * 2 - 5, LatoMinimo * 12, LatoMinimo * 2 + 5)
 
         g.DrawString(("1 cm"), MiaBrushFont, Brushes.Black, LatoMinimo * 13, LatoMinimo * 2 - 14)
+        MiaPen.Dispose() : MiaPenGrey.Dispose() : MiaBrushFont.Dispose()
 
     End Sub
 
@@ -660,12 +675,16 @@ Public Class FormEs01
         Dim myStartInfo As New _
             System.Diagnostics.ProcessStartInfo("notepad.EXE")
         newProcess = System.Diagnostics.Process.Start(myStartInfo)
-        ' The UI thread is held here, polling every 50 ms, until Notepad has created its main
-        ' window. Without a handle, SetParent has nothing to move.
-        While (newProcess.MainWindowHandle.Equals(System.IntPtr.Zero))
+        ' The UI thread is held here, polling every 50 ms for at most 5 seconds, until Notepad has
+        ' created its main window. Without a handle, SetParent has nothing to move; a Notepad that
+        ' ends first, or hands its window to another process, is not docked.
+        Dim Attese As Integer = 0
+        While (Not newProcess.HasExited AndAlso newProcess.MainWindowHandle.Equals(System.IntPtr.Zero) AndAlso Attese < 100)
             System.Threading.Thread.Sleep(50)
             newProcess.Refresh()
+            Attese += 1
         End While
+        If newProcess.HasExited OrElse newProcess.MainWindowHandle.Equals(System.IntPtr.Zero) Then Exit Sub
         ' Notepad becomes a child window of this form, so MoveWindow takes client coordinates.
         SetParent(newProcess.MainWindowHandle, Me.Handle)
         MoveWindow(newProcess.MainWindowHandle, 10, 5, 400, 350, True)

@@ -7,12 +7,11 @@ Module ModuloBase
     Public MioRandom As New Random
     Public Sub ImpostaForm(ByRef QualeForm As Form)
         Try
-            ' This relative path resolves against the current directory, not the application
-            ' folder the sounds use.
-            QualeForm.Cursor = New System.Windows.Forms.Cursor("Bigmaus.cur")
+            ' The cursor is read from the application folder, as the sounds are.
+            QualeForm.Cursor = New System.Windows.Forms.Cursor(My.Application.Info.DirectoryPath & "\Bigmaus.cur")
             Dim Ctrl As Control
             For Each Ctrl In QualeForm.Controls
-                Ctrl.Cursor = New System.Windows.Forms.Cursor("Bigmaus.cur")
+                Ctrl.Cursor = New System.Windows.Forms.Cursor(My.Application.Info.DirectoryPath & "\Bigmaus.cur")
             Next
         Catch ex As Exception
         End Try

@@ -88,7 +88,9 @@ Public Class Rombo1Tests
 
     <Fact>
     Public Sub RispostaErrataOVuota()
-        Rispondi("")
+        For Each Vuota In {"", ",", ".,"}
+            Rispondi(Vuota)
+        Next
         Assert.Equal("Errati 0", Controllo("LabelErrati").Text)
         Controllo("TextBoxNumero").Text = (Soluzione() + 5).ToString("0.##")
         Dim Invio = GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
@@ -97,6 +99,23 @@ Public Class Rombo1Tests
         Assert.Equal("Errati 1", Controllo("LabelErrati").Text)
         Assert.False(CType(Controllo("TextBoxNumero"), TextBox).ReadOnly)
         Assert.False(Esercizio.PulsanteAvanti.Enabled)
+        ' more answers than the 101 rows the archive starts with
+        For Risposta = 2 To 102
+            Rispondi((Soluzione() + 5).ToString("0.##"))
+        Next
+        Assert.Equal("Errati 102", Controllo("LabelErrati").Text)
+    End Sub
+
+    ' In the data of the questions, a whole area shows no decimals and any other two.
+    <Theory>
+    <InlineData("MnuEs4")>
+    <InlineData("MnuEs5")>
+    Public Sub AreaNeiDatiDellaDomanda(voceEsercizio As String)
+        For Volta = 1 To 20
+            Menu(voceEsercizio)
+            Dim Area = Dati()("A")
+            Assert.Contains("A = cm² " & Area.ToString(If(Area = Decimal.Truncate(Area), "0", "0.00")) & vbCr, Controllo("Label1").Text)
+        Next
     End Sub
 
     <Fact>
@@ -130,10 +149,16 @@ Public Class Rombo1Tests
     <Fact>
     Public Sub CartaMillimetrataSpentaEAccesa()
         Dim Immagine = CType(Controllo("PictureBox1"), PictureBox)
-        ' the first red centimetre line, between two vertical millimetre lines
-        Dim Punto As New Point((Immagine.Height \ 120) * 3 \ 2, (Immagine.Height \ 120) * 2)
+        ' taller than wide, as on a screen turned upright
+        Immagine.Height = Immagine.Width + 200
+        Dim Millimetro = Immagine.Height \ 120
+        ' the first red centimetre line, between two vertical millimetre lines, and the first red
+        ' vertical line, between the two lowest horizontal lines
+        Dim Punto As New Point(Millimetro * 3 \ 2, Millimetro * 2)
+        Dim PuntoInBasso As New Point(Millimetro * 2, (Immagine.Height \ Millimetro - 1) * Millimetro + Millimetro \ 2)
         Menu("CartaMillimetrataToolStripMenuItem")
         Assert.Equal(Color.Red.ToArgb(), CType(Immagine.Image, Bitmap).GetPixel(Punto.X, Punto.Y).ToArgb())
+        Assert.Equal(Color.Red.ToArgb(), CType(Immagine.Image, Bitmap).GetPixel(PuntoInBasso.X, PuntoInBasso.Y).ToArgb())
         Menu("CartaMillimetrataToolStripMenuItem")
         Assert.Equal(0, CType(Immagine.Image, Bitmap).GetPixel(Punto.X, Punto.Y).ToArgb())
     End Sub
