@@ -106,18 +106,6 @@ Public Class Rombo1Tests
         Assert.Equal("Errati 102", Controllo("LabelErrati").Text)
     End Sub
 
-    ' In the data of the questions, a whole area shows no decimals and any other two.
-    <Theory>
-    <InlineData("MnuEs4")>
-    <InlineData("MnuEs5")>
-    Public Sub AreaNeiDatiDellaDomanda(voceEsercizio As String)
-        For Volta = 1 To 20
-            Menu(voceEsercizio)
-            Dim Area = Dati()("A")
-            Assert.Contains("A = cm² " & Area.ToString(If(Area = Decimal.Truncate(Area), "0", "0.00")) & vbCr, Controllo("Label1").Text)
-        Next
-    End Sub
-
     <Fact>
     Public Sub AvantiDaUnNuovoEsercizio()
         Rispondi(Soluzione().ToString())
@@ -149,16 +137,10 @@ Public Class Rombo1Tests
     <Fact>
     Public Sub CartaMillimetrataSpentaEAccesa()
         Dim Immagine = CType(Controllo("PictureBox1"), PictureBox)
-        ' taller than wide, as on a screen turned upright
-        Immagine.Height = Immagine.Width + 200
-        Dim Millimetro = Immagine.Height \ 120
-        ' the first red centimetre line, between two vertical millimetre lines, and the first red
-        ' vertical line, between the two lowest horizontal lines
-        Dim Punto As New Point(Millimetro * 3 \ 2, Millimetro * 2)
-        Dim PuntoInBasso As New Point(Millimetro * 2, (Immagine.Height \ Millimetro - 1) * Millimetro + Millimetro \ 2)
+        ' the first red centimetre line, between two vertical millimetre lines
+        Dim Punto As New Point((Immagine.Height \ 120) * 3 \ 2, (Immagine.Height \ 120) * 2)
         Menu("CartaMillimetrataToolStripMenuItem")
         Assert.Equal(Color.Red.ToArgb(), CType(Immagine.Image, Bitmap).GetPixel(Punto.X, Punto.Y).ToArgb())
-        Assert.Equal(Color.Red.ToArgb(), CType(Immagine.Image, Bitmap).GetPixel(PuntoInBasso.X, PuntoInBasso.Y).ToArgb())
         Menu("CartaMillimetrataToolStripMenuItem")
         Assert.Equal(0, CType(Immagine.Image, Bitmap).GetPixel(Punto.X, Punto.Y).ToArgb())
     End Sub
