@@ -31,7 +31,6 @@ Public Class Form1
         ' This runs after FormatField, so it overrides the None that FormatField sets for a
         ' leading zero.
         LastInput = Operation.Operand
-        Exit Sub
     End Sub
 
 
@@ -114,7 +113,7 @@ Public Class Form1
                     Me.lblDisplay.Text = "0" + newChar.ToString
                     LastInput = Operation.Operand
                 ElseIf newChar = "0" Then
-                    If Me.lblDisplay.Text.ToString <> "0" Then
+                    If Me.lblDisplay.Text <> "0" Then
                         Me.lblDisplay.Text = 0
                         LastInput = Operation.None
                     End If
@@ -283,13 +282,13 @@ Public Class Form1
         Select Case e.KeyChar
             ' Keys 0-9, backspace, + - * /, "." and Enter are handled. "." enters the decimal comma.
             ' Enter acts like the "=" button but adds nothing to the tape.
-            Case Convert.ToChar(48) To Convert.ToChar(57) : FormatField(e.KeyChar) : LastInput = Operation.Operand
-            Case Convert.ToChar(8) : Backspace()
-            Case Convert.ToChar(43) : Addition()
-            Case Convert.ToChar(45) : Subtraction()
-            Case Convert.ToChar(42) : Multiplication()
-            Case Convert.ToChar(47) : Division()
-            Case Convert.ToChar(46) : FormatField(",")
+            Case "0"c To "9"c : FormatField(e.KeyChar) : LastInput = Operation.Operand
+            Case ControlChars.Back : Backspace()
+            Case "+"c : Addition()
+            Case "-"c : Subtraction()
+            Case "*"c : Multiplication()
+            Case "/"c : Division()
+            Case "."c : FormatField(",")
             Case ControlChars.Cr : DisplayResult() : cOperator = "="
         End Select
     End Sub
