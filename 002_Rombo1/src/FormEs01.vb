@@ -364,7 +364,6 @@ Public Class FormEs01
 
     Private Sub StampaScheda(ByVal SePdf As Boolean)
         'manda gli esercizi completati sul foglio OpenOffice
-        Dim MioTitolo As String
         Dim I, j As Integer
 
         ' Stop before creating any document when OpenOffice is missing.
@@ -384,8 +383,7 @@ Public Class FormEs01
 
             clsOO_Testo.InserisciData()
 
-            MioTitolo = "Rombo"
-            clsOO_Testo.InserisciTitolo(MioTitolo)
+            clsOO_Testo.InserisciTitolo("Rombo")
             'inserisci tabella dati
 
             clsOO_Testo.InserisciTabella(3, QuantiEserciziCompletati + 2)        'aggiunge 1 alla tabella che contiene anche l'etichetta
@@ -416,7 +414,7 @@ Public Class FormEs01
         ImpostaMenu()
     End Sub
 
-    Private Sub ButtonConferma_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PulsanteConferma.Click
+    Private Sub PulsanteConferma_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PulsanteConferma.Click
         ControllaNumero()
     End Sub
 
@@ -427,10 +425,10 @@ Public Class FormEs01
     Private Sub TextBoxNumero_KeyPress(ByVal sender As Object, ByVal e As _
                                     System.Windows.Forms.KeyPressEventArgs) Handles TextBoxNumero.KeyPress
 
-        ' This lets through digits, backspace (8), Ctrl+C (3), Enter (13), comma (44) and period
-        ' (46), and drops every other key.
-        If Not IsNumeric(e.KeyChar) And Asc(e.KeyChar) <> 8 _
-            And Asc(e.KeyChar) <> 3 And Asc(e.KeyChar) <> 13 And Asc(e.KeyChar) <> 44 And Not Asc(e.KeyChar) = 46 Then
+        ' This lets through digits, backspace, Ctrl+C (3), Enter, comma and period, and drops every
+        ' other key.
+        If Not IsNumeric(e.KeyChar) And e.KeyChar <> ControlChars.Back _
+            And Asc(e.KeyChar) <> 3 And e.KeyChar <> ControlChars.Cr And e.KeyChar <> "," And Not e.KeyChar = "." Then
             e.Handled = True
         End If
 
@@ -594,7 +592,7 @@ Public Class FormEs01
         g.DrawLine(MiaPen, LatoMinimo * 2, LatoMinimo * 2 - 5, LatoMinimo * 2, LatoMinimo * 2 + 5)
         g.DrawLine(MiaPen, LatoMinimo * 12, LatoMinimo * 2 - 5, LatoMinimo * 12, LatoMinimo * 2 + 5)
 
-        g.DrawString(("1 cm"), MiaBrushFont, Brushes.Black, LatoMinimo * 13, LatoMinimo * 2 - 14)
+        g.DrawString("1 cm", MiaBrushFont, Brushes.Black, LatoMinimo * 13, LatoMinimo * 2 - 14)
         MiaPen.Dispose() : MiaPenGrey.Dispose() : MiaBrushFont.Dispose()
 
     End Sub
@@ -671,10 +669,7 @@ Public Class FormEs01
 
     Private Sub ButtonNotepad_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonNotepad.Click
         If Not Avviato Then Exit Sub
-        Dim newProcess As Process
-        Dim myStartInfo As New _
-            System.Diagnostics.ProcessStartInfo("notepad.EXE")
-        newProcess = System.Diagnostics.Process.Start(myStartInfo)
+        Dim newProcess As Process = System.Diagnostics.Process.Start("notepad.EXE")
         ' The UI thread is held here, polling every 50 ms for at most 5 seconds, until Notepad has
         ' created its main window. Without a handle, SetParent has nothing to move; a Notepad that
         ' ends first, or hands its window to another process, is not docked.
