@@ -67,6 +67,13 @@ Public Class Form1
         Me.txtHiden.Focus()
 
     End Sub
+    ' Cancel makes the next digit start a new entry instead of appending to the error text, and
+    ' iNumOps = 0 makes that entry the first number of a new calculation.
+    Private Sub ShowError()
+        Me.lblDisplay.Text = "Errore"
+        LastInput = Operation.Cancel
+        iNumOps = 0
+    End Sub
     Private Sub ResetCalc()
         dFirst = 0.0
         dSecond = 0.0
@@ -182,10 +189,7 @@ Public Class Form1
                         ' counts as the decimal separator depends on regional settings.
                         dFirst = CDbl(Me.lblDisplay.Text())
                     Catch ex As Exception
-                        ' As after a division by zero, the next entry starts a new calculation.
-                        Me.lblDisplay.Text = "Errore"
-                        LastInput = Operation.Cancel
-                        iNumOps = 0
+                        ShowError()
                         Exit Sub
                     End Try
 
@@ -193,9 +197,7 @@ Public Class Form1
                     Try
                         dSecond = CDbl(Me.lblDisplay.Text())
                     Catch ex As Exception
-                        Me.lblDisplay.Text = "Errore"
-                        LastInput = Operation.Cancel
-                        iNumOps = 0
+                        ShowError()
                         Exit Sub
                     End Try
 
@@ -209,13 +211,9 @@ Public Class Form1
                         Case "*"
                             dFirst *= dSecond
                         Case "/"
-                            ' This leaves before LastInput becomes Operator. Cancel makes the next
-                            ' digit start a new entry instead of appending to the error text, and
-                            ' iNumOps = 0 makes that entry the first number of a new calculation.
+                            ' This leaves before LastInput becomes Operator.
                             If dSecond = 0 Then
-                                Me.lblDisplay.Text = "Errore"
-                                LastInput = Operation.Cancel
-                                iNumOps = 0
+                                ShowError()
                                 Exit Sub
                             End If
                             dFirst /= dSecond
