@@ -11,7 +11,7 @@ Module ModuloBase
             QualeForm.Cursor = New System.Windows.Forms.Cursor(My.Application.Info.DirectoryPath & "\Bigmaus.cur")
             Dim Ctrl As Control
             For Each Ctrl In QualeForm.Controls
-                Ctrl.Cursor = New System.Windows.Forms.Cursor(My.Application.Info.DirectoryPath & "\Bigmaus.cur")
+                Ctrl.Cursor = QualeForm.Cursor
             Next
         Catch ex As Exception
         End Try
